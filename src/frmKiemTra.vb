@@ -110,7 +110,7 @@ Public Class frmKiemTra
             drKiemTra("DeXuatChinhSua") = "Vào menu 1.Hệ thống->2.Quản trị dữ liệu ->1.Thông tin hệ thống -> Chọn tab Hình thức kế toán -> Nhập định dạng số lượng #,###.##"
             dtKiemTra.Rows.Add(drKiemTra)
         End If
-        If InStr(Chuoi(drTTKH("DinhDangSoLuong")), "#.###", CompareMethod.Binary) = 1 Then
+        If InStr(Chuoi(drTTKH("DinhDangNgoaiTe")), "#.###", CompareMethod.Binary) = 1 Then
             drKiemTra = dtKiemTra.NewRow
             drKiemTra("NghiepVu") = strNghiepVu
             drKiemTra("Loi") = "Sai định dạng ngoại tệ"
