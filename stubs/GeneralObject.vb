@@ -26,10 +26,9 @@ Namespace GeneralObject
         ''' The row of the bound table under the current cell, Nothing when there is none.
         ''' </summary>
         Public Function CurrentRow() As DataRow
-            If DataSource Is Nothing Then Return Nothing
-            Dim cm As CurrencyManager = CType(BindingContext(DataSource, DataMember), CurrencyManager)
+            Dim cm As CurrencyManager = Binding()
             Dim intRow As Integer = CurrentCell.RowNumber
-            If intRow < 0 OrElse intRow >= cm.Count Then Return Nothing
+            If cm Is Nothing OrElse intRow < 0 OrElse intRow >= cm.Count Then Return Nothing
             Return CType(cm.List(intRow), DataRowView).Row
         End Function
 
@@ -45,9 +44,14 @@ Namespace GeneralObject
             End If
         End Sub
 
-        Private Function CurrentColumnStyle() As DataGridColumnStyle
+        Private Function Binding() As CurrencyManager
             If DataSource Is Nothing Then Return Nothing
-            Dim cm As CurrencyManager = CType(BindingContext(DataSource, DataMember), CurrencyManager)
+            Return CType(BindingContext(DataSource, DataMember), CurrencyManager)
+        End Function
+
+        Private Function CurrentColumnStyle() As DataGridColumnStyle
+            Dim cm As CurrencyManager = Binding()
+            If cm Is Nothing Then Return Nothing
             Dim tblStyle As DataGridTableStyle = TableStyles(CType(cm.List, System.ComponentModel.ITypedList).GetListName(Nothing))
             If tblStyle Is Nothing OrElse CurrentCell.ColumnNumber >= tblStyle.GridColumnStyles.Count Then Return Nothing
             Return tblStyle.GridColumnStyles(CurrentCell.ColumnNumber)
