@@ -17,9 +17,10 @@ sock=$data/mariadb.sock
 
 setting() { sed -n "s/^$1=//Ip" "$config" | tr -d '\r' | tail -n 1; }
 quoted() { local s=${1//\\/\\\\}; s=${s//\'/\\\'}; printf "'%s'" "$s"; }
+up() { mariadb-admin --no-defaults --socket="$sock" -uroot ping >/dev/null 2>&1; }
 sql() { mariadb --no-defaults --socket="$sock" -uroot --default-character-set=utf8mb4 "$@"; }
 
-if ! mariadb-admin --no-defaults --socket="$sock" -uroot ping >/dev/null 2>&1; then
+if ! up; then
     if [ ! -d "$data/mysql" ]; then
         mkdir -p "$data"
         mariadb-install-db --no-defaults --user=root --datadir="$data" --lower-case-table-names=1 >"$data/install.log" 2>&1 ||
@@ -29,10 +30,10 @@ if ! mariadb-admin --no-defaults --socket="$sock" -uroot ping >/dev/null 2>&1; t
         --bind-address=127.0.0.1 --skip-name-resolve --lower-case-table-names=1 \
         --log-error="$data/error.log" </dev/null >/dev/null 2>&1 &
     for _ in $(seq 60); do
-        mariadb-admin --no-defaults --socket="$sock" -uroot ping >/dev/null 2>&1 && break
+        up && break
         sleep 0.5
     done
-    mariadb-admin --no-defaults --socket="$sock" -uroot ping >/dev/null || { cat "$data/error.log"; exit 1; }
+    up || { cat "$data/error.log"; exit 1; }
 fi
 
 db=$(setting DATABASE)
