@@ -338,7 +338,7 @@ Public Class frmKiemTra
             ' The unit on a detail line must be either the item's base DVT in DM_VatTu or one of
             ' its extra units in DM_VatTu_DVT.
             strSQL = "Select A.* from (Select A.SoPhieu,A.SoCT,A.NgayNhap,A.VAT_Seri,A.VAT_So,B.VatTuID,B.DVT from PS_ChungTu A inner join PS_ChiTiet B on A.SoPhieu=B.Sophieu and A.Thang=B.Thang" & _
-                     " where (B.VatTuID is not null or B.VatTuID<>'')) A where DVT not in (Select DVT from DM_VatTu where ID=A.VatTuID union all " & _
+                     " where (B.VatTuID is not null and B.VatTuID<>'')) A where DVT not in (Select DVT from DM_VatTu where ID=A.VatTuID union all " & _
                      " Select DVT from DM_VatTu_DVT where VatTuID=A.VatTuID)"
             dtTmp = m_DataAccess.Table(strSQL)
             For Each drTmp In dtTmp.Rows
@@ -493,7 +493,7 @@ Public Class frmKiemTra
                 drKiemTra("NghiepVu") = strNghiepVu
                 ' Math.Abs drops the sign, so the message gives the size of the balance but not
                 ' whether it is debit or credit.
-                drKiemTra("Loi") = "Số dư cuối kỳ tài khoản " & Chuoi(drTmp("TKID")) & " là " & Math.Abs(CInt(drTmp("SoDu")))
+                drKiemTra("Loi") = "Số dư cuối kỳ tài khoản " & Chuoi(drTmp("TKID")) & " là " & Math.Abs(CLng(drTmp("SoDu")))
                 drKiemTra("DeXuatChinhSua") = "Kiểm tra bút toán kết chuyển số liệu tại chức năng Tổng hợp -> Kết chuyển số liệu cuối kỳ"
                 dtKiemTra.Rows.Add(drKiemTra)
             Next

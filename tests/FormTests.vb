@@ -138,7 +138,8 @@ Public Class FormTests
     <Fact>
     Public Sub MonthEndBalance_OnlyAccountsFrom5WithABalanceThroughTheMonth()
         Using frm = Shown()
-            Assert.Equal({"Kiểm tra số dư cuối kỳ: Số dư cuối kỳ tài khoản 511 là 1000"}, Findings(Run(frm, 5)))
+            Assert.Equal({"Kiểm tra số dư cuối kỳ: Số dư cuối kỳ tài khoản 511 là 1000",
+                          "Kiểm tra số dư cuối kỳ: Số dư cuối kỳ tài khoản 811 là 3000000000"}, Findings(Run(frm, 5)))
         End Using
     End Sub
 
@@ -166,7 +167,7 @@ Public Class FormTests
     Public Sub Rules_UntickedBoxesAreLeftOutAndASecondRunListsEachFindingOnce()
         Using frm = Shown()
             Dim first = Findings(Run(frm, 1, 2, 3, 4, 5))
-            Assert.Equal(29, first.Length)
+            Assert.Equal(30, first.Length)
             Assert.Equal(first, Findings(Run(frm, 1, 2, 3, 4, 5)))
             Assert.Empty(Findings(Run(frm)))
         End Using
