@@ -60,7 +60,7 @@ Public Class frmKiemTra
         KiemTraDuLieuLienQuanDenDoiTuongCongno()
         KiemTraTinhHopLyCuaSoLieuCapNhat()
         KiemTraDuLieuLienQuanDenSoDuCuoiKy()
-        KiemTraRalsaLio()
+        KiemTraTinhHopLyCuaSoLieuCapNhatTheoQuyCach()
 
         ' The table style applies only when its MappingName equals the table name "KiemTraDuLieu".
         ' The designer leaves it blank, so it must be set after binding. Its column styles map to
@@ -509,7 +509,8 @@ Public Class frmKiemTra
     ''' </summary>
     Private Sub KiemTraTinhHopLyCuaSoLieuCapNhat()
         On Error Resume Next
-        ' This method and KiemTraRalsaLio share this checkbox and month combo.
+        ' This method and KiemTraTinhHopLyCuaSoLieuCapNhatTheoQuyCach share this checkbox and month
+        ' combo.
         If chkKiemTraTinhHopLeCuasoLieu.Checked = True And CInt(cboThangKiemTraSoLieu.Text) > 0 Then
             Dim drTmp As DataRow
             Dim dtTmp As DataTable
@@ -575,7 +576,7 @@ Public Class frmKiemTra
     ''' <summary>
     ''' Runs the same two comparisons with finer matching keys.
     ''' </summary>
-    Private Sub KiemTraRalsaLio()
+    Private Sub KiemTraTinhHopLyCuaSoLieuCapNhatTheoQuyCach()
         On Error Resume Next
         If chkKiemTraTinhHopLeCuasoLieu.Checked = True And CInt(cboThangKiemTraSoLieu.Text) > 0 Then
             Dim drTmp As DataRow
