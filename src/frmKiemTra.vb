@@ -366,8 +366,8 @@ Public Class frmKiemTra
             Next
             prg.Value = prg.Value + 1
             strNghiepVu = "Phiếu nhập trả hàng không đính kèm phiếu nhập kho hàng trả về"
-            ' Same rule for returns: each NHTL voucher must be named in SoPhieuLienKet by a
-            ' PXKO... by a PNKO voucher of the same month.
+            ' Same rule for returns: each NHTL voucher must be named in SoPhieuLienKet by a PNKO
+            ' voucher of the same month.
             strSQL = "Select * from PS_Chungtu A where A.Chungtuid='NHTL'  and Sophieu not in " & _
                     "(Select Sophieulienket from PS_Chungtu B  where B.Thang=A.Thang and B.ChungTuID='PNKO' and B.Sophieulienket<>'')"
             dtTmp = m_DataAccess.Table(strSQL)
